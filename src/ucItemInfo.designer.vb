@@ -486,7 +486,7 @@ Partial Class ucItemInfo
         Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.BackColor = System.Drawing.Color.Transparent
         Me.Controls.Add(Me.tlpMain)
-        Me.Name = "ucItemInfo"
+        MyBase.Name = "ucItemInfo"
         Me.Size = New System.Drawing.Size(729, 216)
         Me.tlpMain.ResumeLayout(False)
         Me.tlpMain.PerformLayout()
