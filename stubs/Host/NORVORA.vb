@@ -52,7 +52,7 @@ Namespace NORVORA
 
         Public Event StatusChanged(sender As Object, e As J2EventArg.DataChangedEventArgs)
 
-        Private ReadOnly _Header As New Label With {.AutoSize = True, .Dock = DockStyle.Top}
+        Private ReadOnly _Header As New Label With {.AutoSize = True, .Dock = DockStyle.Top, .UseMnemonic = False}
         Private _Status As enumStatus = enumStatus.Show
 
         Public Sub New()
