@@ -1,5 +1,6 @@
 ''' <summary>
-''' Jobs 2-4: the plug-in's settings, asked of the host through SettingsAction.
+''' Jobs 1-4: what the plug-in tells the host about itself, and its settings, asked of the host
+''' through SettingsAction.
 ''' </summary>
 Public Class SettingsTests
 
@@ -29,6 +30,16 @@ Public Class SettingsTests
         (enumLedger.Purchases, enumSubLedger.CalendarMovements, "ShowInPurchaseTransactions"),
         (enumLedger.Purchases, enumSubLedger.CalendarMovementsDel, "ShowInPurchaseDeliveryTransactions"),
         (enumLedger.Purchases, enumSubLedger.CalendarMovementsOrd, "ShowInPurchaseOrderTransactions")}
+
+    <Fact>
+    Public Sub Plugin_DescribesItselfToTheHost()
+        Dim Plugin As iJ2BasePI = New ucItemInfo
+        Assert.Equal("Transaction Item : SP & Costs", Plugin.Name)
+        Assert.Equal(Plugin.AboutDescription, Plugin.ToolTipText)
+        Assert.Equal(IO.File.GetLastWriteTime(Plugin.DLLFile), Plugin.AboutDate)
+        Assert.Equal(GetType(ucItemInfo).Assembly.GetName.Version, Plugin.AboutVersion)
+        Assert.Equal(New Drawing.Size(32, 32), Plugin.Logo.Size)
+    End Sub
 
     <Theory>
     <InlineData("")>
