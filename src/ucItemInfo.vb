@@ -346,6 +346,9 @@ Public Class ucItemInfo
 
     End Sub
 
+    ' The latest selection's worker parameters. A worker started for an earlier selection leaves
+    ' the text boxes alone.
+    Private _QtyRequest As Object() = Nothing
     Private Sub RefreshQty(oItem As IBS_DAL.IItem)
         Try
 
@@ -361,10 +364,15 @@ Public Class ucItemInfo
                 txtPhysicalQty.Text = Stock.StkPhysQty
                 txtPendingSalesQty.Text = Stock.StkPendingSalesQty
                 txtPendingPurchQty.Text = Stock.StkPendingPurchQty
+                ' Cleared until the worker sets them, so a failed query leaves no other item's figures.
+                txtBookedQty.Text = ""
+                txtOrderedQty.Text = ""
+                txtFreeQty.Text = ""
 
                 ' RefreshQty2 reads these by position: context, code, physical, pending purchase,
                 ' pending sales. Keep both in step.
                 Dim P As Object() = New Object() {DB, Stock.StkCode, Stock.StkPhysQty, Stock.StkPendingPurchQty, Stock.StkPendingSalesQty}
+                _QtyRequest = P
 
                 Dim NewThread As New Thread(AddressOf Me.RefreshQty2)
                 ' A background thread does not keep the application alive if the form closes
@@ -374,6 +382,7 @@ Public Class ucItemInfo
 
             Else
                 ' Non-stock items get all six quantities zeroed at once, and no thread is started.
+                _QtyRequest = Nothing
                 txtPhysicalQty.Text = 0
                 txtPendingSalesQty.Text = 0
                 txtPendingPurchQty.Text = 0
@@ -453,7 +462,7 @@ Public Class ucItemInfo
             ' TG01 is the same accuracy code the quantity text boxes use.
             FreeQty = DB.GetDecimalAccuracy("TG01").NumRound(FreeQty.Value, DecimalAccuracy.enumDAType.Curncy)
 
-            UpdateQtyTextBoxes(BookedQty, OrderedQty, FreeQty.Value)
+            UpdateQtyTextBoxes(BookedQty, OrderedQty, FreeQty.Value, Params)
         Catch ex As J2Errors.ThreadAborted
             'Just for keeping things wrapped up within a certain time, cleaning it up.
         Catch ex As ThreadAbortException
@@ -465,20 +474,24 @@ Public Class ucItemInfo
         Catch ex As J2Errors.myAppException
             ErrorMsg(ex.Message)
         Catch ex As System.Exception
-            ' Other failures are logged and shown only for dealer users. Anyone else gets no
+            ' Other failures are logged, and shown only for dealer users. Anyone else gets no
             ' message.
+            If Not Me.IsDisposed Then Call LogError(ex)
             If Not Me.IsDisposed AndAlso NORVORA.Project_Public.oApp.UserInfo.IsDealer Then
-                Call LogError(ex)
                 ErrorMsg(String.Format("Application {0} captured an exception while{1}Refreshing the Stock Quantities! Please refresh the data!", NORVORA.Project_Public.oApp.AppName, Environment.NewLine))
                 If Utility.DebugMode OrElse NORVORA.Project_Public.oApp.UserInfo.IsDealer Then
                     ErrorMsg(ex.Message)
                     If Utility.DebugMode Then Stop
                 End If
             End If
+        Finally
+            ' The worker alone uses the data context it was handed, so it releases it here.
+            CType(Params(0), IBS_DAL.IBSDataContext)?.Dispose()
         End Try
     End Sub
 
-    Private Sub UpdateQtyTextBoxes(Booked As Decimal, Ordered As Decimal, Free As Decimal)
+    ' Request is the worker's parameters; figures for any but the latest request are dropped.
+    Private Sub UpdateQtyTextBoxes(Booked As Decimal, Ordered As Decimal, Free As Decimal, Optional Request As Object() = Nothing)
         ' RefreshQty2 calls this from its worker thread, so the text boxes must be set through
         ' Invoke.
         If Me.InvokeRequired Then
@@ -486,10 +499,10 @@ Public Class ucItemInfo
                 ' Invoke blocks the worker until the UI thread runs this. If the control is
                 ' disposed between the check and the call, RefreshQty2 swallows the
                 ' ObjectDisposedException.
-                Me.Invoke(Sub() UpdateQtyTextBoxes(Booked, Ordered, Free))
+                Me.Invoke(Sub() UpdateQtyTextBoxes(Booked, Ordered, Free, Request))
             End If
         Else
-            If Not (Me.IsDisposed Or Me.Disposing) Then
+            If Not (Me.IsDisposed Or Me.Disposing) AndAlso Request Is _QtyRequest Then
                 Me.txtBookedQty.Text = Booked
                 Me.txtOrderedQty.Text = Ordered
                 Me.txtFreeQty.Text = Free

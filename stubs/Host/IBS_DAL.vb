@@ -136,6 +136,8 @@ Namespace IBS_DAL
     End Class
 
     Public Class IBSDataContext
+        Implements IDisposable
+
         Public Property OTranHeads As New List(Of OTranHead)
         Public Property OSTranLines As New List(Of OSTranLine)
         Public Property OrderTracks As New List(Of OrderTrack)
@@ -146,6 +148,10 @@ Namespace IBS_DAL
             If DA Is Nothing Then Throw New NORVORA.J2Errors.myAppException(String.Format("Decimal accuracy {0} is not defined.", Code))
             Return DA
         End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            ' The tables are kept in memory: there is no connection to release.
+        End Sub
     End Class
 
     Public Class OTranHead

@@ -131,6 +131,24 @@ Public Class PanelTests
     End Sub
 
     <Fact>
+    Public Sub EarlierLinesLateWorker_LeavesTheLaterLinesFigures()
+        Dim Heads As New GatedList(DB.OTranHeads)
+        Dim Contexts As New Queue(Of IBSDataContext)({New IBSDataContext With {.OTranHeads = Heads, .OSTranLines = DB.OSTranLines,
+            .OrderTracks = DB.OrderTracks, .DecimalAccuracies = DB.DecimalAccuracies}, DB})
+        ApplicationLibrary.fGetDataConnection = Function(NewConnection) Contexts.Dequeue
+        ShowPanel()
+        Panel.UpdateItem(New Item With {.ItemObject = A100, .Price = 54}, EventArgs.Empty)
+        Panel.UpdateItem(New Item With {.ItemObject = New Stock With {.StkCode = "B200", .StkPhysQty = 50, .StkPendingSalesQty = 0, .StkPendingPurchQty = 0}}, EventArgs.Empty)
+        PumpUntil(Function() Find("txtFreeQty").Text = "29")
+
+        ' B200: booked (-30 - -9) * -1 = 21, nothing ordered, free 50 - 21 = 29. A100's worker ends
+        ' last; its figures, if they were shown, would end the wait.
+        Heads.Gate.Set()
+        PumpUntil(Function() Find("txtFreeQty").Text <> "29")
+        Assert.Equal({21D, 0D, 29D}, Figures("txtBookedQty", "txtOrderedQty", "txtFreeQty"))
+    End Sub
+
+    <Fact>
     Public Sub PendingQuantityOfNothing_GivesNoFreeQuantity()
         NORVORA.Project_Public.oApp.UserInfo.IsDealer = True
         A100.StkPendingSalesQty = Nothing
@@ -188,6 +206,25 @@ Public Class PanelTests
         ShowPanel()
         Assert.Equal(HasRight, Find("tlpCosts").Visible)
     End Sub
+
+    ''' <summary>
+    ''' Order heads whose enumeration waits for Gate, so a worker's query ends when the test says.
+    ''' </summary>
+    Private Class GatedList
+        Inherits List(Of OTranHead)
+        Implements IEnumerable(Of OTranHead)
+
+        Public ReadOnly Gate As New Threading.ManualResetEventSlim
+
+        Public Sub New(Heads As IEnumerable(Of OTranHead))
+            MyBase.New(Heads)
+        End Sub
+
+        Private Function GatedEnumerator() As IEnumerator(Of OTranHead) Implements IEnumerable(Of OTranHead).GetEnumerator
+            Gate.Wait()
+            Return GetEnumerator()
+        End Function
+    End Class
 
     ''' <summary>
     ''' Collects what the stand-in's LogError and ErrorMsg write through Trace.
