@@ -89,11 +89,7 @@ Public Class ucItemInfo
         End If
         _LastItemHash = NewHash
 
-        Dim bInvoked As Boolean = False
-
         Try
-            bInvoked = True
-
             If oItem IsNot Nothing AndAlso oItem.ItemObject IsNot Nothing Then
                 'Freeze the Prices before adding it to the xCntrl.
                 oItem.PriceFreeze()
@@ -120,8 +116,6 @@ Public Class ucItemInfo
 
             Me.UcItemSellingPrices1.ItemBindingSource.DataSource = iItem
             Me.UcItemSellingPrices1.UpdateStockValues()
-
-            bInvoked = False
 
             ' Runs after the bindings are set, so any quantity error is reported separately from
             ' the price update.
