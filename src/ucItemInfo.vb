@@ -416,7 +416,7 @@ Public Class ucItemInfo
 
             ' Sums line quantity times the line's transaction-code stock value for this item, over
             ' orders in the given ledger. It returns 0 when nothing matches.
-            Dim iQty As Func(Of String, Decimal) = Function(Ledger As String) As Decimal
+            Dim LinesQty As Func(Of String, Decimal) = Function(Ledger As String) As Decimal
                                                        Dim Qty As Nullable(Of Decimal) = (From TH In DB.OTranHeads
                                                                                           Group Join OSTL In DB.OSTranLines.Where(Function(Line) Line.STLStkCode = strItemCode) On TH.THOSysRef Equals OSTL.STLOSysRef Into Ords = Group
                                                                                           Where BookedStatus.Contains(TH.THStatus) AndAlso TH.THLedger = Ledger
@@ -426,21 +426,21 @@ Public Class ucItemInfo
                                                    End Function
 
 
-            ' Same as iQty, but over order tracking rows for stock, signed by the header's
+            ' Same as LinesQty, but over order tracking rows for stock, signed by the header's
             ' transaction code.
-            Dim oQty As Func(Of String, Decimal) = Function(Ledger As String) As Decimal
+            Dim TrackedQty As Func(Of String, Decimal) = Function(Ledger As String) As Decimal
                                                        Dim Qty As Nullable(Of Decimal) = (From TH In DB.OTranHeads
-                                                                                          Group Join OSTL In DB.OrderTracks.Where(Function(Track) Track.OTRefCode = strItemCode AndAlso Track.OTTranType = NORVORA.EnumerationExtensions.GetStringReference(IBS_DAL.enumItemType.Stock)) On TH.THOSysRef Equals OSTL.OTOSysRef Into Ords = Group
+                                                                                          Group Join OT In DB.OrderTracks.Where(Function(Track) Track.OTRefCode = strItemCode AndAlso Track.OTTranType = NORVORA.EnumerationExtensions.GetStringReference(IBS_DAL.enumItemType.Stock)) On TH.THOSysRef Equals OT.OTOSysRef Into Ords = Group
                                                                                           Where BookedStatus.Contains(TH.THStatus) AndAlso TH.THLedger = Ledger
                                                                                           Select Ords.Sum(Function(Ord) Ord.OTQty * TH.TranCode.TCStkValue)).Sum()
                                                        If Not Qty.HasValue Then Qty = 0
                                                        Return Qty.Value
                                                    End Function
 
-            Dim PurchaseLinesQty As Decimal = iQty(NORVORA.EnumerationExtensions.GetStringReference(enumLedger.Purchases))
-            Dim SalesLinesQty As Decimal = iQty(NORVORA.EnumerationExtensions.GetStringReference(enumLedger.Sales))
-            Dim PurchaseTrackedQty As Decimal = oQty(NORVORA.EnumerationExtensions.GetStringReference(enumLedger.Purchases))
-            Dim SalesTrackedQty As Decimal = oQty(NORVORA.EnumerationExtensions.GetStringReference(enumLedger.Sales))
+            Dim PurchaseLinesQty As Decimal = LinesQty(NORVORA.EnumerationExtensions.GetStringReference(enumLedger.Purchases))
+            Dim SalesLinesQty As Decimal = LinesQty(NORVORA.EnumerationExtensions.GetStringReference(enumLedger.Sales))
+            Dim PurchaseTrackedQty As Decimal = TrackedQty(NORVORA.EnumerationExtensions.GetStringReference(enumLedger.Purchases))
+            Dim SalesTrackedQty As Decimal = TrackedQty(NORVORA.EnumerationExtensions.GetStringReference(enumLedger.Sales))
 
             ' Untracked sales quantity with its sign flipped. Lines of -10 and tracked -6 give
             ' (-10 - -6) * -1 = 4.
